@@ -22,7 +22,7 @@ Public Class frmA1_3DicAddComplete
             Case "ユーザー対訳集の追加"
                 frmA1_4_TaySearchR.Close()
                 frmA1_4_TayFolderSel.Close()
-                frmA1_4Taiyaku.Close()
+                frmA1_4List.Close()
                 frmA1_TaiyakuUtility.Show()
         End Select
     End Sub

@@ -70,14 +70,14 @@ Public Class frmA1_4List
             strOptionSelected = "自動"
             Me.Hide()
             frmA1_TaiyakuUtility.Hide()
-            frmA1_4ListAll.ShowDialog()
+            frmA1_4_TaySearchR.ShowDialog()
         End If
 
         If rbn2FolderSelect.Checked Then
             strOptionSelected = "手動"
             Me.Hide()
             frmA1_TaiyakuUtility.Hide()
-            frmA1_4ListFolder.ShowDialog()
+            frmA1_4_TayFolderSel.ShowDialog()
         End If
 
     End Sub

@@ -25,7 +25,7 @@ Public Class frmA1_4_TayFolderSel
                 frmA1_TaiyakuUtility.Show()
 
             Case 1
-                frmA1_4Taiyaku.Show()
+                frmA1_4List.Show()
 
             Case 2
                 ' Leaves strSelectedFolder intact for the search screen.

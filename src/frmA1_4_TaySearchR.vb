@@ -42,12 +42,12 @@ Public Class frmA1_4_TaySearchR
 
                 Select Case strOptionSelected
                     Case "削除"
-                        frmA1_4Taiyaku.Show()
+                        frmA1_4List.Show()
                     Case "手動"
                         strSelectedFolder = ""
                         frmA1_4_TayFolderSel.Show()
                     Case "自動"
-                        frmA1_4Taiyaku.Show()
+                        frmA1_4List.Show()
                 End Select
             Case 2
         End Select

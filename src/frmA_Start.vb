@@ -29,6 +29,7 @@ Public Class frmA_Start
 
   Dim blnCancel As Boolean = False               'Cancelフラグ
   Dim blnStart As Boolean = False
+  Dim blnLoaded As Boolean = False               'Mono: ShowInTaskbarの変更でハンドルが作り直されるとLoadが再び呼ばれる
 
   'RegistrationCheck用
   Dim IPA2 As System.Net.IPAddress
@@ -145,6 +146,8 @@ Public Class frmA_Start
 
   Private Sub frmA_Start_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     On Error GoTo 0
+    If blnLoaded Then Exit Sub
+    blnLoaded = True
     intOSVersion = OsVersion()
     Select Case intOSVersion
       Case 0       '8.1以降
@@ -945,6 +948,12 @@ Public Class frmA_Start
   End Sub
 #End Region
 #Region "btnTayLancher"
+  Private Sub btnTayLancher_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    'ドラッグ開始位置を覚える
+    If (e.Button = System.Windows.Forms.MouseButtons.Left) Then
+      mousePoint = New Point(e.X, e.Y)
+    End If
+  End Sub
   Private Sub btnTayLancher_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnTayLancher.MouseUp
     Me.Cursor = Cursors.Default
   End Sub
