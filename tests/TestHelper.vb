@@ -1,0 +1,104 @@
+Imports System.Threading
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Lays out the stand-in install and runs a test's forms on a thread of their own, answering the
+''' message boxes that they show.
+''' </summary>
+Module TestHelper
+
+    Public ReadOnly Root As String = FindRoot()
+    ''' <summary>The texts of the message boxes answered, in order.</summary>
+    Public Messages As New List(Of String)
+    ''' <summary>How the next message boxes are answered.</summary>
+    Public Answer As DialogResult = DialogResult.OK
+
+    Private Function FindRoot() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(d, "CATStarterR.slnx"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c))
+        Loop
+        Return d
+    End Function
+
+    ''' <summary>
+    ''' Lays the stand-in install out anew with stubs/setup.sh, registering it, and returns its folder.
+    ''' The folder stays the same: Mono keeps the registry keys that a process has read in memory.
+    ''' </summary>
+    Public Function Install() As String
+        Dim dest As String = Path.Combine(Path.GetTempPath(), "cats-test")
+        If Directory.Exists(dest) Then Directory.Delete(dest, True)
+        Dim p As Process = Process.Start(New ProcessStartInfo("bash", """" & Root & "/stubs/setup.sh"" """ & dest & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Assert.Equal(0, p.ExitCode)
+        Environment.SetEnvironmentVariable("HOME", dest & "/User/My Documents")
+        Messages.Clear()
+        Answer = DialogResult.OK
+        Return dest
+    End Function
+
+    ''' <summary>Runs body on a new STA thread, so that the forms' default instances are new.</summary>
+    Public Sub OnUi(ByVal body As Action)
+        Dim err As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler tm.Tick, AddressOf AnswerBoxes
+                                tm.Start()
+                                Try
+                                    body()
+                                Catch ex As Exception
+                                    err = ex
+                                End Try
+                                tm.Stop()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    f.Dispose()
+                                Next
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If err IsNot Nothing Then Throw New Exception(err.ToString(), err)
+    End Sub
+
+    Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" And f.Visible Then
+                Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(f.Text & ":" & CStr(fld.GetValue(f)))
+                f.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Pumps messages until cond holds or the seconds run out.</summary>
+    Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until cond()
+            If Now > until Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Shows the bar as OnCreateMainForm makes it.</summary>
+    Public Function StartBar() As frmA_Start
+        Dim bar As frmA_Start = Global.CATStarterR.My.MyProject.Forms.frmA_Start
+        bar.Show()
+        WaitFor(Function() False, 1)
+        Return bar
+    End Function
+
+    ''' <summary>Stops the bar's port 9000 listener, which lives as long as the process, and closes the bar.</summary>
+    Public Sub CloseBar(ByVal bar As frmA_Start)
+        Dim fld As FieldInfo = GetType(frmA_Start).GetField("server", BindingFlags.NonPublic Or BindingFlags.Instance)
+        WaitFor(Function() fld.GetValue(bar) IsNot Nothing, 15)
+        If fld.GetValue(bar) IsNot Nothing Then CType(fld.GetValue(bar), Net.Sockets.TcpListener).Stop()
+        bar.NotifyIcon1.Visible = False
+        bar.Dispose()
+    End Sub
+
+End Module
