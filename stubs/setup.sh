@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Stand-in installer for 対訳君, CheckAlign and the bar (run after `dotnet build` at the root).
-# Lays out a stand-in 対訳君 install folder and a CheckAlign install folder under the folder given,
+# Lays out a stand-in 対訳君 install folder and a CheckAlign install folder under the folder given
+# (with the stand-in programs Taiyaku.exe and CheckAlign.exe built from stubs/),
 # with the data files in Shift-JIS as on Japanese Windows, makes the stand-in user's
 # "My Documents" folder beside them, and writes the registry values their installers would write;
 # the bar's own folder is the build output.
@@ -13,7 +14,9 @@ tay="$dest/Taiyaku"; ca="$dest/CheckAlign"; bar="$root/src/bin/Debug"
 rm -rf "$tay" "$ca"
 mkdir -p "$dest/User/My Documents"
 cp -r "$here/install/Taiyaku" "$tay"
-cp -r "$here/install/CheckAlign" "$ca"
+mkdir -p "$ca"
+cp "$here/Taiyaku/bin/Debug/net48/Taiyaku.exe" "$tay/"
+cp "$here/CheckAlign/bin/Debug/net48/CheckAlign.exe" "$ca/"
 for f in "$tay/初期設定/dicpath" "$tay/初期設定/taipath" "$tay/初期設定/jwin/window0" "$tay/IMAGE/dicpathAlter" "$tay/IMAGE/MultiDicExplain.txt"; do
   sed "s|{TAY}|$tay|g" "$f" | iconv -f UTF-8 -t SHIFT_JIS > "$f.sjis" && mv "$f.sjis" "$f"
 done
