@@ -28,6 +28,8 @@ Partial Class frmA1_4List
         Me.Label11 = New System.Windows.Forms.Label()
         Me.rbn1AllAuto = New System.Windows.Forms.RadioButton()
         Me.rbn2FolderSelect = New System.Windows.Forms.RadioButton()
+        Me.rbn3DeleteDic = New System.Windows.Forms.RadioButton()
+        Me.Label8 = New System.Windows.Forms.Label()
         Me.btnCancel2 = New System.Windows.Forms.Button()
         Me.btnNext = New System.Windows.Forms.Button()
         Me.btnBack = New System.Windows.Forms.Button()
@@ -75,6 +77,25 @@ Partial Class frmA1_4List
         Me.rbn2FolderSelect.Text = "フォルダ別一覧(&F)"
         Me.rbn2FolderSelect.UseVisualStyleBackColor = True
         '
+        'rbn3DeleteDic
+        '
+        Me.rbn3DeleteDic.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.rbn3DeleteDic.Location = New System.Drawing.Point(31, 136)
+        Me.rbn3DeleteDic.Name = "rbn3DeleteDic"
+        Me.rbn3DeleteDic.Size = New System.Drawing.Size(140, 31)
+        Me.rbn3DeleteDic.TabIndex = 45
+        Me.rbn3DeleteDic.TabStop = True
+        Me.rbn3DeleteDic.Text = "対訳集の削除(&D)"
+        Me.rbn3DeleteDic.UseVisualStyleBackColor = True
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(177, 145)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(287, 24)
+        Me.Label8.TabIndex = 49
+        Me.Label8.Text = "すでに対訳君に登録されているユーザー対訳集を削除します。"
+        '
         'btnCancel2
         '
         Me.btnCancel2.Location = New System.Drawing.Point(368, 175)
@@ -114,6 +135,8 @@ Partial Class frmA1_4List
         Me.Controls.Add(Me.Label11)
         Me.Controls.Add(Me.rbn1AllAuto)
         Me.Controls.Add(Me.rbn2FolderSelect)
+        Me.Controls.Add(Me.rbn3DeleteDic)
+        Me.Controls.Add(Me.Label8)
         Me.Controls.Add(Me.btnCancel2)
         Me.Controls.Add(Me.btnNext)
         Me.Controls.Add(Me.btnBack)
@@ -131,6 +154,8 @@ Partial Class frmA1_4List
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents rbn1AllAuto As System.Windows.Forms.RadioButton
     Friend WithEvents rbn2FolderSelect As System.Windows.Forms.RadioButton
+    Friend WithEvents rbn3DeleteDic As System.Windows.Forms.RadioButton
+    Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents btnCancel2 As System.Windows.Forms.Button
     Friend WithEvents btnNext As System.Windows.Forms.Button
     Friend WithEvents btnBack As System.Windows.Forms.Button

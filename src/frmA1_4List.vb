@@ -24,6 +24,7 @@ Public Class frmA1_4List
 
         rbn1AllAuto.Checked = False
         rbn2FolderSelect.Checked = False
+        rbn3DeleteDic.Checked = False
 
         strOptionSelected = ""
     End Sub
@@ -56,6 +57,10 @@ Public Class frmA1_4List
         btnNext.Enabled = True
     End Sub
 
+    Private Sub rbn3DeleteDic_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbn3DeleteDic.CheckedChanged
+        btnNext.Enabled = True
+    End Sub
+
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
         Me.Close()
@@ -64,7 +69,7 @@ Public Class frmA1_4List
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
 
 
-        ' Both radio buttons share one container, so at most one branch runs. ShowDialog blocks
+        ' The radio buttons share one container, so at most one branch runs. ShowDialog blocks
         ' until the listing form closes.
         If rbn1AllAuto.Checked Then
             strOptionSelected = "自動"
@@ -78,6 +83,13 @@ Public Class frmA1_4List
             Me.Hide()
             frmA1_TaiyakuUtility.Hide()
             frmA1_4_TayFolderSel.ShowDialog()
+        End If
+
+        If rbn3DeleteDic.Checked Then
+            strOptionSelected = "削除"
+            Me.Hide()
+            frmA1_TaiyakuUtility.Hide()
+            frmA1_4_TaySearchR.ShowDialog()
         End If
 
     End Sub

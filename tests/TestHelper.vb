@@ -34,7 +34,12 @@ Module TestHelper
         p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         Assert.Equal(0, p.ExitCode)
-        Environment.SetEnvironmentVariable("HOME", dest & "/User/My Documents")
+        ' What the bar's start reads before any screen opens.
+        Module1.intOSVersion = Module1.OsVersion()
+        Module1.strCATSBarPath = Module1.InstallFolderReadCATSBar(Nothing)
+        Module1.strCAPath = Module1.InstallFolderReadCA(Nothing)
+        Module1.strTayPath = Module1.InstallFolderReadTay(Nothing)
+        Module1.No0_Main()
         Messages.Clear()
         Answer = DialogResult.OK
         Return dest
@@ -43,6 +48,8 @@ Module TestHelper
     ''' <summary>Runs body on a new STA thread, so that the forms' default instances are new.</summary>
     Public Sub OnUi(ByVal body As Action)
         Dim err As Exception = Nothing
+        Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If err Is Nothing Then err = e.Exception
+        AddHandler Application.ThreadException, onError
         Dim t As New Thread(Sub()
                                 Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
                                 AddHandler tm.Tick, AddressOf AnswerBoxes
@@ -60,6 +67,7 @@ Module TestHelper
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         t.Join()
+        RemoveHandler Application.ThreadException, onError
         If err IsNot Nothing Then Throw New Exception(err.ToString(), err)
     End Sub
 
@@ -84,9 +92,33 @@ Module TestHelper
         Return True
     End Function
 
+    ''' <summary>Runs act once from the message loop when cond holds: for what a modal dialog shows.</summary>
+    Public Sub WhenReady(ByVal cond As Func(Of Boolean), ByVal act As Action)
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                If cond() Then
+                                    tm.Stop()
+                                    act()
+                                End If
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>The visible form of type T, or Nothing: unlike a default instance, it makes none.</summary>
+    Public Function Shown(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>The forms' default instances, as the program's code reaches them.</summary>
+    Public ReadOnly Property Forms As Global.CATStarterR.My.MyProject.MyForms
+        Get
+            Return Global.CATStarterR.My.MyProject.Forms
+        End Get
+    End Property
+
     ''' <summary>Shows the bar as OnCreateMainForm makes it.</summary>
     Public Function StartBar() As frmA_Start
-        Dim bar As frmA_Start = Global.CATStarterR.My.MyProject.Forms.frmA_Start
+        Dim bar As frmA_Start = Forms.frmA_Start
         bar.Show()
         WaitFor(Function() False, 1)
         Return bar

@@ -1,0 +1,152 @@
+Imports CATStarterR.Module1
+
+''' <summary>Jobs 7 and 14: the utility's hub, the glossary menu, saving and restoring the settings.</summary>
+Public Class UtilityTests
+
+    <Fact>
+    Public Sub HubButtonsOpenTheirScreensWhichShowTheHubAgain()
+        Install()
+        OnUi(Sub()
+                 Dim hub As frmA1_TaiyakuUtility = Forms.frmA1_TaiyakuUtility
+                 hub.Show()
+                 hub.btn1_Dictionary.PerformClick()
+                 Assert.True(WaitFor(Function() Shown(Of frmA123_Dictionary)() IsNot Nothing))
+                 Assert.False(hub.Visible)
+                 Forms.frmA123_Dictionary.btnCancel2.PerformClick()
+                 Assert.True(WaitFor(Function() hub.Visible))
+
+                 Dim menuShown As Boolean = False
+                 WhenReady(Function() Shown(Of frmA1_4List)() IsNot Nothing,
+                           Sub()
+                               menuShown = True
+                               Forms.frmA1_4List.btnCancel2.PerformClick()
+                           End Sub)
+                 hub.btn2_Taiyakushu.PerformClick()
+                 Assert.True(menuShown)
+                 Assert.True(hub.Visible)
+
+                 hub.btn3_Succeed.PerformClick()
+                 Assert.True(WaitFor(Function() Shown(Of frmB_Succeed)() IsNot Nothing))
+                 Assert.False(hub.Visible)
+                 Forms.frmB_Succeed.Close()
+                 Assert.True(WaitFor(Function() hub.Visible))
+
+                 hub.btn4_Close.PerformClick()
+                 Assert.True(WaitFor(Function() Not hub.Visible))
+             End Sub)
+    End Sub
+
+    ''' <summary>Picks a choice of the glossary menu and presses Next; returns what showed up.</summary>
+    Private Shared Function ThroughGlossaryMenu(ByVal choose As Func(Of frmA1_4List, RadioButton), ByVal seen As Func(Of String)) As String
+        Dim result As String = Nothing
+        OnUi(Sub()
+                 WhenReady(Function() Shown(Of frmA1_4List)() IsNot Nothing,
+                           Sub()
+                               WhenReady(Function()
+                                             result = seen()
+                                             Return result IsNot Nothing
+                                         End Function, Sub()
+                                                       End Sub)
+                               choose(Forms.frmA1_4List).Checked = True
+                               Forms.frmA1_4List.btnNext.PerformClick()
+                           End Sub)
+                 Forms.frmA1_TaiyakuUtility.Show()
+                 Forms.frmA1_TaiyakuUtility.btn2_Taiyakushu.PerformClick()
+                 WaitFor(Function() result IsNot Nothing, 20)
+             End Sub)
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub GlossaryMenuReachesEachModeOfTheGlossaryScreens()
+        Dim dest As String = Install()
+        ' 自動: searches the drives, here one empty folder, and says that nothing was found.
+        Directory.CreateDirectory(dest & "/empty")
+        DriveTable = {dest & "/empty/"}
+        n0 = 1
+        Assert.Equal("対訳集の検索", ThroughGlossaryMenu(Function(m) m.rbn1AllAuto,
+            Function()
+                Dim notFound As frmA1_3y = Shown(Of frmA1_3y)()
+                If notFound Is Nothing Then Return Nothing
+                Assert.Equal("自動", strOptionSelected)
+                notFound.btnCompleted.PerformClick()
+                Return notFound.Text
+            End Function))
+        ' 手動: the folder picker.
+        Assert.Equal("手動", ThroughGlossaryMenu(Function(m) m.rbn2FolderSelect,
+            Function()
+                Dim picker As frmA1_4_TayFolderSel = Shown(Of frmA1_4_TayFolderSel)()
+                If picker Is Nothing Then Return Nothing
+                picker.btnCancel2.PerformClick()
+                Return strOptionSelected
+            End Function))
+        ' 削除: lists taipath, which holds no glossary yet.
+        Messages.Clear()
+        ThroughGlossaryMenu(Function(m) m.rbn3DeleteDic, Function() If(Messages.Count > 0, Messages(0), Nothing))
+        Assert.Equal({"ユーザー対訳集の削除:ユーザー対訳集がありません。処理を終了します。"}, Messages)
+        Assert.Equal("削除", strOptionSelected)
+    End Sub
+
+    ''' <summary>Where frmB_Succeed keeps its backups: the documents folder less "My Documents".</summary>
+    Private Shared Function BackupFolder() As String
+        Dim docs As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        Assert.EndsWith("My Documents", docs)
+        Return docs.Substring(0, docs.Length - 12) & "Application Data/対訳君V2"
+    End Function
+
+    Private Shared Sub Save()
+        OnUi(Sub()
+                 Dim closed As Boolean = False
+                 WhenReady(Function() Shown(Of frmA1_3DicAddComplete)() IsNot Nothing,
+                           Sub()
+                               closed = Forms.frmA1_3DicAddComplete.lblA1_3.Text = "対訳君の設定を保存しました。"
+                               Forms.frmA1_3DicAddComplete.btn1_FormClose.PerformClick()
+                           End Sub)
+                 Forms.frmB_Succeed.Show()
+                 Forms.frmB_Succeed.btn1_Reserve.PerformClick()
+                 Assert.True(closed, String.Join(vbLf, Messages))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveKeepsOneOlderCopyAndRestoreBringsTheSettingsBack()
+        Dim tay As String = Install() & "/Taiyaku"
+        Dim backup As String = BackupFolder()
+        If Directory.Exists(backup) Then Directory.Delete(backup, True)
+        Dim dicpath As String = File.ReadAllText(tay & "/初期設定/dicpath")
+        Save()
+        Assert.Equal(dicpath, File.ReadAllText(backup & "/初期設定BKUP/dicpath"))
+        Assert.True(File.Exists(backup & "/IMAGE_BKUP/dicpathAlter"))
+        File.WriteAllText(tay & "/初期設定/dicpath", "changed")
+        File.WriteAllText(tay & "/IMAGE/dicpathAlter", "changed")
+        Save()
+        Assert.Equal(dicpath, File.ReadAllText(backup & "/初期設定BKUP_Old/dicpath"))
+        Assert.Equal("changed", File.ReadAllText(backup & "/初期設定BKUP/dicpath"))
+        Assert.True(Directory.Exists(backup & "/IMAGE_BKUP_Old"))
+        File.WriteAllText(tay & "/初期設定/dicpath", "lost")
+        File.WriteAllText(tay & "/IMAGE/dicpathAlter", "lost")
+        OnUi(Sub()
+                 WhenReady(Function() Shown(Of frmA1_3DicAddComplete)() IsNot Nothing, Sub() Forms.frmA1_3DicAddComplete.Close())
+                 Forms.frmB_Succeed.Show()
+                 Forms.frmB_Succeed.btn2_Recovery.PerformClick()
+             End Sub)
+        Assert.StartsWith("設定復元の確認:", Messages.Single())
+        Assert.Equal("changed", File.ReadAllText(tay & "/初期設定/dicpath"))
+        Assert.Equal("changed", File.ReadAllText(tay & "/IMAGE/dicpathAlter"))
+    End Sub
+
+    <Fact>
+    Public Sub RestoreWithNoBackupSaysSoAndChangesNothing()
+        Dim tay As String = Install() & "/Taiyaku"
+        Dim backup As String = BackupFolder()
+        If Directory.Exists(backup) Then Directory.Delete(backup, True)
+        Dim dicpath As Byte() = File.ReadAllBytes(tay & "/初期設定/dicpath")
+        OnUi(Sub()
+                 Forms.frmB_Succeed.Show()
+                 Forms.frmB_Succeed.btn2_Recovery.PerformClick()
+             End Sub)
+        Assert.Contains("設定を保存したフォルダが見つかりません", Messages.Single())
+        Assert.Equal(dicpath, File.ReadAllBytes(tay & "/初期設定/dicpath"))
+    End Sub
+
+End Class
