@@ -1057,7 +1057,7 @@ Public Class frmA123_DicSearchR
             If k2 = String.Empty Then
             Else
                 k1 = String.Empty
-                k1 = k1 & k2 & Environment.NewLine
+                k1 = k1 & k2 & vbCrLf
 
 
                 If Directory.Exists(k1 & "\HONMON") Then
@@ -1115,9 +1115,9 @@ Public Class frmA123_DicSearchR
 
                         ' Example: k2 "D:\Dic\Foo\DATA" gives k3 "D:\Dic\Foo". The name is "Foo"
                         ' and the location is "D:\Dic\Foo".
-                        s30 = k2.LastIndexOf("\")
+                        s30 = k2.LastIndexOf(IO.Path.DirectorySeparatorChar)
                         k3 = k2.Substring(0, s30)
-                        s20 = k3.LastIndexOf("\") + 1
+                        s20 = k3.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
                         k4 = k3.Substring(s20)
                         o4(0) = k4
                         o4(1) = "ユーザー辞書"
@@ -1175,7 +1175,7 @@ Public Class frmA123_DicSearchR
         For Each k2 In IdxFile
             If k2 = String.Empty Then
             Else
-                i = k2.LastIndexOf("\")
+                i = k2.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 k3 = k2.Substring(0, i)
                 If File.Exists(k3 + "\EXINFO.INI") Then
                     s4 = k2
@@ -1273,7 +1273,7 @@ Public Class frmA123_DicSearchR
                 biblist = New System.Collections.Specialized.StringCollection()
                 ProgressBarExe()
                 biblist1_E = New System.Collections.Specialized.StringCollection()
-                pl = CAT_Filename.LastIndexOf("\")
+                pl = CAT_Filename.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 Path1 = CAT_Filename.Substring(0, pl)                       'CATALOGSファイルを含むフォルダ
 
                 For Each sL In Directory.GetDirectories(Path1)
@@ -1399,7 +1399,7 @@ Public Class frmA123_DicSearchR
                     ' here.
                     If CatFiles.Length <> 0 Then
                         s20 = 0
-                        pl = Path1.LastIndexOf("\")
+                        pl = Path1.LastIndexOf(IO.Path.DirectorySeparatorChar)
                         For s20 = 0 To s0 - 1
                             ' newarray(,2) always holds the CATALOGS folder, so every name read
                             ' passes this test. All books of one catalog get Path1 as their
@@ -1525,13 +1525,13 @@ Public Class frmA123_DicSearchR
                 biblist_E = New System.Collections.Specialized.StringCollection()
 
 
-                k5_E = strTayPath & "\jsd\GN\GENIUS\DATA\HONMONF"
+                k5_E = (strTayPath & "\jsd\GN\GENIUS\DATA\HONMONF").Replace("\"c, IO.Path.DirectorySeparatorChar)
                 If HonmonfBook = k5_E Then
                     biblist1_Happening.Add(strTayPath & "\jsd\GN")
                     biblist_E.Add("ジーニアス英和〈第４版〉・和英〈第２版〉辞典")
                 End If
 
-                k5_E = strTayPath & "\jsd\JE\HANDBOOK\DATA\HONMONF"
+                k5_E = (strTayPath & "\jsd\JE\HANDBOOK\DATA\HONMONF").Replace("\"c, IO.Path.DirectorySeparatorChar)
                 If HonmonfBook = k5_E Then
                     biblist1_Happening.Add(strTayPath & "\jsd\JE")
                     biblist_E.Add("CD-ROM版　新実用英語ハンドブック")
@@ -1662,7 +1662,7 @@ Public Class frmA123_DicSearchR
             Else
                 fa = File.GetAttributes(Folder)
 
-                If (fa And FileAttributes.System) <> 0 Then
+                If (fa And (FileAttributes.System Or FileAttributes.ReparsePoint)) <> 0 Then
                     'システムフォルダは検索しない
                     GoTo step1
 
@@ -1723,7 +1723,7 @@ step1:
             If Folder = "" Then
             Else
                 fa = File.GetAttributes(Folder)
-                If (fa And FileAttributes.System) <> 0 Then
+                If (fa And (FileAttributes.System Or FileAttributes.ReparsePoint)) <> 0 Then
                     'システムフォルダは検索しない
                     GoTo step2
 

@@ -599,7 +599,7 @@ Err72:
 
                 ' Drops the file name and keeps the folder holding utmap; that folder is the
                 ' glossary itself.
-                Locate = dicpath.LastIndexOf("\")
+                Locate = dicpath.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 dicpath = dicpath.Substring(0, Locate) 'フォルダーのパスに置換えた
 
                 'ユーザー対訳集のファイルが揃っているフォルダーの
@@ -613,7 +613,7 @@ Err72:
 
                     ' The last segment becomes the name and the rest the location. The Next
                     ' handlers join them again with "\".
-                    Locate = dicpath.LastIndexOf("\")
+                    Locate = dicpath.LastIndexOf(IO.Path.DirectorySeparatorChar)
                     strDicsName = dicpath.Substring(Locate + 1)    '<= Case 0
                     'Case 1 => 常に"ユーザー対訳集"
                     strDicsPath = dicpath.Substring(0, Locate)    '<= Case 2
@@ -743,7 +743,7 @@ Err72:
 
                 ''2014/06/24
                 'ファイル属性が"SYSTEM"であるかどうか
-                If (attribs And FileAttributes.System) <> 0 Then
+                If (attribs And (FileAttributes.System Or FileAttributes.ReparsePoint)) <> 0 Then
                     Continue For
                 End If
 
@@ -828,7 +828,7 @@ Err72:
                 ''2014/06/24
                 'ファイル属性が"SYSTEM"であるかどうか
 
-                If (attribs And FileAttributes.System) <> 0 Then
+                If (attribs And (FileAttributes.System Or FileAttributes.ReparsePoint)) <> 0 Then
                     Continue For
                 End If
 

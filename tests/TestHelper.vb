@@ -60,20 +60,21 @@ Module TestHelper
                                     err = ex
                                 End Try
                                 tm.Stop()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not o.InvokeRequired).ToList()
                                     f.Dispose()
                                 Next
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
         t.Start()
-        t.Join()
+        If Not t.Join(TimeSpan.FromMinutes(3)) Then err = New TimeoutException("forms still open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text)))
         RemoveHandler Application.ThreadException, onError
         If err IsNot Nothing Then Throw New Exception(err.ToString(), err)
     End Sub
 
     Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "MessageBoxForm" And f.Visible Then
+            If f.GetType().Name = "MessageBoxForm" AndAlso Not f.InvokeRequired AndAlso f.Visible Then
                 Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Messages.Add(f.Text & ":" & CStr(fld.GetValue(f)))
                 f.DialogResult = Answer
@@ -104,9 +105,11 @@ Module TestHelper
         tm.Start()
     End Sub
 
-    ''' <summary>The visible form of type T, or Nothing: unlike a default instance, it makes none.</summary>
+    ''' <summary>
+    ''' This thread's visible form of type T, or Nothing: unlike a default instance, it makes none.
+    ''' </summary>
     Public Function Shown(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) Not f.InvokeRequired AndAlso f.Visible)
     End Function
 
     ''' <summary>The forms' default instances, as the program's code reaches them.</summary>
