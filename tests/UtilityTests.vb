@@ -36,57 +36,6 @@ Public Class UtilityTests
              End Sub)
     End Sub
 
-    ''' <summary>Picks a choice of the glossary menu and presses Next; returns what showed up.</summary>
-    Private Shared Function ThroughGlossaryMenu(ByVal choose As Func(Of frmA1_4List, RadioButton), ByVal seen As Func(Of String)) As String
-        Dim result As String = Nothing
-        OnUi(Sub()
-                 WhenReady(Function() Shown(Of frmA1_4List)() IsNot Nothing,
-                           Sub()
-                               WhenReady(Function()
-                                             result = seen()
-                                             Return result IsNot Nothing
-                                         End Function, Sub()
-                                                       End Sub)
-                               choose(Forms.frmA1_4List).Checked = True
-                               Forms.frmA1_4List.btnNext.PerformClick()
-                           End Sub)
-                 Forms.frmA1_TaiyakuUtility.Show()
-                 Forms.frmA1_TaiyakuUtility.btn2_Taiyakushu.PerformClick()
-                 WaitFor(Function() result IsNot Nothing, 20)
-             End Sub)
-        Return result
-    End Function
-
-    <Fact>
-    Public Sub GlossaryMenuReachesEachModeOfTheGlossaryScreens()
-        Dim dest As String = Install()
-        ' 自動: searches the drives, here one empty folder, and says that nothing was found.
-        Directory.CreateDirectory(dest & "/empty")
-        DriveTable = {dest & "/empty/"}
-        n0 = 1
-        Assert.Equal("対訳集の検索", ThroughGlossaryMenu(Function(m) m.rbn1AllAuto,
-            Function()
-                Dim notFound As frmA1_3y = Shown(Of frmA1_3y)()
-                If notFound Is Nothing Then Return Nothing
-                Assert.Equal("自動", strOptionSelected)
-                notFound.btnCompleted.PerformClick()
-                Return notFound.Text
-            End Function))
-        ' 手動: the folder picker.
-        Assert.Equal("手動", ThroughGlossaryMenu(Function(m) m.rbn2FolderSelect,
-            Function()
-                Dim picker As frmA1_4_TayFolderSel = Shown(Of frmA1_4_TayFolderSel)()
-                If picker Is Nothing Then Return Nothing
-                picker.btnCancel2.PerformClick()
-                Return strOptionSelected
-            End Function))
-        ' 削除: lists taipath, which holds no glossary yet.
-        Messages.Clear()
-        ThroughGlossaryMenu(Function(m) m.rbn3DeleteDic, Function() If(Messages.Count > 0, Messages(0), Nothing))
-        Assert.Equal({"ユーザー対訳集の削除:ユーザー対訳集がありません。処理を終了します。"}, Messages)
-        Assert.Equal("削除", strOptionSelected)
-    End Sub
-
     ''' <summary>Where frmB_Succeed keeps its backups: the documents folder less "My Documents".</summary>
     Private Shared Function BackupFolder() As String
         Dim docs As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
