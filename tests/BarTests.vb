@@ -10,46 +10,36 @@ Public Class BarTests
     <Fact>
     Public Sub TaiyakuRunsWithItsDataRecoveredAndProtectedAgainWhenItExits()
         Dim tay As String = Install() & "/Taiyaku"
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     bar.btn1_2TaiyakuMain.PerformClick()
-                     Assert.True(File.Exists(tay & "/jsd/GN/CATALOGS"))
-                     Assert.Equal(File.ReadAllBytes(tay & "/lanvato/JE/SYSJE.dat"), File.ReadAllBytes(tay & "/jsd/JE/CATALOGS"))
-                     Assert.True(File.Exists(tay & "/jsd/GN/GENIUS/DATA/HONMON"))
-                     Assert.True(File.Exists(tay & "/jsd/JE/HAJIMENI/DATA/HONMON"))
-                     Assert.True(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMON"))
-                     Assert.False(bar.btn1_2TaiyakuMain.Enabled)
-                     Assert.False(bar.btn2_TaiyakuUtility.Enabled)
-                     Assert.False(bar.対訳君を起動ToolStripMenuItem.Enabled)
-                     Assert.False(bar.Process1.HasExited)
-                     bar.Process1.Kill()
-                     Assert.True(WaitFor(Function() bar.btn1_2TaiyakuMain.Enabled))
-                     Assert.False(File.Exists(tay & "/jsd/GN/CATALOGS"))
-                     Assert.False(File.Exists(tay & "/jsd/JE/CATALOGS"))
-                     Assert.True(File.Exists(tay & "/jsd/GN/GENIUS/DATA/HONMONF"))
-                     Assert.False(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMON"))
-                     Assert.True(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMONF"))
-                     Assert.True(bar.btn2_TaiyakuUtility.Enabled)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            bar.btn1_2TaiyakuMain.PerformClick()
+            Assert.True(File.Exists(tay & "/jsd/GN/CATALOGS"))
+            Assert.Equal(File.ReadAllBytes(tay & "/lanvato/JE/SYSJE.dat"), File.ReadAllBytes(tay & "/jsd/JE/CATALOGS"))
+            Assert.True(File.Exists(tay & "/jsd/GN/GENIUS/DATA/HONMON"))
+            Assert.True(File.Exists(tay & "/jsd/JE/HAJIMENI/DATA/HONMON"))
+            Assert.True(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMON"))
+            Assert.False(bar.btn1_2TaiyakuMain.Enabled)
+            Assert.False(bar.btn2_TaiyakuUtility.Enabled)
+            Assert.False(bar.対訳君を起動ToolStripMenuItem.Enabled)
+            Assert.False(bar.Process1.HasExited)
+            bar.Process1.Kill()
+            Assert.True(WaitFor(Function() bar.btn1_2TaiyakuMain.Enabled))
+            Assert.False(File.Exists(tay & "/jsd/GN/CATALOGS"))
+            Assert.False(File.Exists(tay & "/jsd/JE/CATALOGS"))
+            Assert.True(File.Exists(tay & "/jsd/GN/GENIUS/DATA/HONMONF"))
+            Assert.False(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMON"))
+            Assert.True(File.Exists(tay & "/jsd/JE/HANDBOOK/DATA/HONMONF"))
+            Assert.True(bar.btn2_TaiyakuUtility.Enabled)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub StartingTaiyakuDropsTheMenuAndCopyrightWindowsOfWindow0()
         Dim tay As String = Install() & "/Taiyaku"
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     bar.対訳君を起動ToolStripMenuItem.PerformClick()
-                     bar.Process1.Kill()
-                     WaitFor(Function() bar.btn1_2TaiyakuMain.Enabled)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            bar.対訳君を起動ToolStripMenuItem.PerformClick()
+            bar.Process1.Kill()
+            WaitFor(Function() bar.btn1_2TaiyakuMain.Enabled)
+        End Sub)
         Assert.Equal({"[WINDOW]", "640", "480", "[DIC_NAME]", "ジーニアス英和辞典", "1", "辞書", "[DIC_NAME]", "新実用英語ハンドブック", "4", "辞書"},
                      File.ReadAllLines(tay & "/初期設定/jwin/window0", Text.Encoding.Default))
     End Sub
@@ -57,63 +47,48 @@ Public Class BarTests
     <Fact>
     Public Sub CheckAlignRunsWithItsButtonsDisabledUntilItExits()
         Install()
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     bar.btn1_1CheckAlign.PerformClick()
-                     Assert.False(bar.Process2.HasExited)
-                     Assert.False(bar.btn1_1CheckAlign.Enabled)
-                     Assert.False(bar.ToolStripMenuItem1.Enabled)
-                     bar.Process2.Kill()
-                     Assert.True(WaitFor(Function() bar.btn1_1CheckAlign.Enabled))
-                     Assert.True(bar.ToolStripMenuItem2.Enabled)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            bar.btn1_1CheckAlign.PerformClick()
+            Assert.False(bar.Process2.HasExited)
+            Assert.False(bar.btn1_1CheckAlign.Enabled)
+            Assert.False(bar.ToolStripMenuItem1.Enabled)
+            bar.Process2.Kill()
+            Assert.True(WaitFor(Function() bar.btn1_1CheckAlign.Enabled))
+            Assert.True(bar.ToolStripMenuItem2.Enabled)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub DraggingTheLeftButtonMovesTheBarAndTheCornerSnapsItBack()
         Install()
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     Dim home As Point = bar.Location
-                     Raise(bar.btnTayLancher, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                     Raise(bar.btnTayLancher, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 205, 5 - 300, 0))
-                     Assert.Equal(New Point(home.X + 200, home.Y - 300), bar.Location)
-                     Raise(bar.btnTayLancher, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5 - 195, 5 + 290, 0))
-                     Assert.Equal(home, bar.Location)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            Dim home As Point = bar.Location
+            Raise(bar.btnTayLancher, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Raise(bar.btnTayLancher, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 205, 5 - 300, 0))
+            Assert.Equal(New Point(home.X + 200, home.Y - 300), bar.Location)
+            Raise(bar.btnTayLancher, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5 - 195, 5 + 290, 0))
+            Assert.Equal(home, bar.Location)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub TheBarShowsOnTopNormallyOrHiddenInTheTray()
         Install()
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     bar.CTMSI_非表示.PerformClick()
-                     Assert.False(bar.Visible)
-                     Assert.True(bar.NotifyIcon1.Visible)
-                     Raise(bar.NotifyIcon1, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-                     Assert.True(bar.Visible)
-                     Assert.True(bar.TopMost)
-                     Assert.False(bar.NotifyIcon1.Visible)
-                     bar.CTSMI_表示1.PerformClick()
-                     Assert.False(bar.TopMost)
-                     Assert.Same(bar.CtMS5_1, bar.btnTayLancher.ContextMenuStrip)
-                     bar.CTMSI_常に表示.PerformClick()
-                     Assert.True(bar.TopMost)
-                     Assert.Same(bar.CtMS5_2, bar.btn5_1.ContextMenuStrip)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            bar.CTMSI_非表示.PerformClick()
+            Assert.False(bar.Visible)
+            Assert.True(bar.NotifyIcon1.Visible)
+            Raise(bar.NotifyIcon1, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            Assert.True(bar.Visible)
+            Assert.True(bar.TopMost)
+            Assert.False(bar.NotifyIcon1.Visible)
+            bar.CTSMI_表示1.PerformClick()
+            Assert.False(bar.TopMost)
+            Assert.Same(bar.CtMS5_1, bar.btnTayLancher.ContextMenuStrip)
+            bar.CTMSI_常に表示.PerformClick()
+            Assert.True(bar.TopMost)
+            Assert.Same(bar.CtMS5_2, bar.btn5_1.ContextMenuStrip)
+        End Sub)
     End Sub
 
     <Fact>
@@ -131,16 +106,11 @@ Public Class BarTests
         Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", dest & "/bin:" & oldPath)
         Try
-            OnUi(Sub()
-                     Dim bar As frmA_Start = StartBar()
-                     Try
-                         bar.ToolStripMenuItem3.PerformClick()
-                         bar.対訳君ユーザーズサイトToolStripMenuItem1.PerformClick()
-                         Assert.True(WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 2))
-                     Finally
-                         CloseBar(bar)
-                     End Try
-                 End Sub)
+            WithBar(Sub(bar)
+                bar.ToolStripMenuItem3.PerformClick()
+                bar.対訳君ユーザーズサイトToolStripMenuItem1.PerformClick()
+                Assert.True(WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 2))
+            End Sub)
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
@@ -150,16 +120,11 @@ Public Class BarTests
     <Fact>
     Public Sub QuitClosesTheBar()
         Install()
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     bar.btn5_2.PerformClick()
-                     Assert.True(WaitFor(Function() Not bar.Visible))
-                     Assert.False(bar.NotifyIcon1.Visible)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            bar.btn5_2.PerformClick()
+            Assert.True(WaitFor(Function() Not bar.Visible))
+            Assert.False(bar.NotifyIcon1.Visible)
+        End Sub)
     End Sub
 
 End Class

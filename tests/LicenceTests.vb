@@ -14,30 +14,25 @@ Public Class LicenceTests
         caKey.SetValue("ActivationKey", "CHECKALIGN0123456789")
         Dim answer As String = Nothing
         Try
-            OnUi(Sub()
-                     Dim bar As frmA_Start = StartBar()
-                     Try
-                         ' The client part finds no PC here and ends; the server part then
-                         ' listens on this machine's own address, the loopback address here.
-                         Dim client As TcpClient = Nothing
-                         WaitFor(Function()
-                                     Try
-                                         client = New TcpClient("127.0.0.1", 9000)
-                                         Return True
-                                     Catch ex As SocketException
-                                         Return False
-                                     End Try
-                                 End Function, 15)
-                         client.ReceiveTimeout = 10000
-                         Dim stream As NetworkStream = client.GetStream()
-                         Dim question As Byte() = Text.Encoding.ASCII.GetBytes("OTHERPC")
-                         stream.Write(question, 0, question.Length)
-                         answer = New StreamReader(stream, Text.Encoding.ASCII).ReadToEnd()
-                         client.Close()
-                     Finally
-                         CloseBar(bar)
-                     End Try
-                 End Sub)
+            WithBar(Sub(bar)
+                ' The client part finds no PC here and ends; the server part then
+                ' listens on this machine's own address, the loopback address here.
+                Dim client As TcpClient = Nothing
+                WaitFor(Function()
+                            Try
+                                client = New TcpClient("127.0.0.1", 9000)
+                                Return True
+                            Catch ex As SocketException
+                                Return False
+                            End Try
+                        End Function, 15)
+                client.ReceiveTimeout = 10000
+                Dim stream As NetworkStream = client.GetStream()
+                Dim question As Byte() = Text.Encoding.ASCII.GetBytes("OTHERPC")
+                stream.Write(question, 0, question.Length)
+                answer = New StreamReader(stream, Text.Encoding.ASCII).ReadToEnd()
+                client.Close()
+            End Sub)
         Finally
             tayKey.DeleteValue("ActivationKey")
             caKey.DeleteValue("ActivationKey")
@@ -54,24 +49,24 @@ Public Class LicenceTests
         ErrorMessage_Tai = "対訳君のライセンス数オーバー"
         ErrorMessage_CA = "CheckAlignのライセンス数オーバー"
         OnUi(Sub()
-                 Dim tay As New frmTay_Progress
-                 tay.Show()
-                 tay.ProgressBarTay.Value = 130
-                 Tick(tay.TimerTay)
-                 Assert.Equal(ErrorMessage_Tai & vbCrLf & "あと、0 分 51 秒後に対訳君をシャットダウンします。", tay.Label1.Text)
-                 tay.ProgressBarTay.Value = 180
-                 Tick(tay.TimerTay)
-                 Assert.False(tay.Visible)
+                Dim tay As New frmTay_Progress
+                tay.Show()
+                tay.ProgressBarTay.Value = 130
+                Tick(tay.TimerTay)
+                Assert.Equal(ErrorMessage_Tai & vbCrLf & "あと、0 分 51 秒後に対訳君をシャットダウンします。", tay.Label1.Text)
+                tay.ProgressBarTay.Value = 180
+                Tick(tay.TimerTay)
+                Assert.False(tay.Visible)
 
-                 Dim ca As New frmCA_Progress
-                 ca.Show()
-                 ca.ProgressBarCA.Value = 75
-                 Tick(ca.TimerCA)
-                 Assert.Equal(ErrorMessage_CA & vbCrLf & "あと、1 分 46 秒後にCheckAlignをシャットダウンします。", ca.Label1.Text)
-                 ca.ProgressBarCA.Value = 180
-                 Tick(ca.TimerCA)
-                 Assert.False(ca.Visible)
-             End Sub)
+                Dim ca As New frmCA_Progress
+                ca.Show()
+                ca.ProgressBarCA.Value = 75
+                Tick(ca.TimerCA)
+                Assert.Equal(ErrorMessage_CA & vbCrLf & "あと、1 分 46 秒後にCheckAlignをシャットダウンします。", ca.Label1.Text)
+                ca.ProgressBarCA.Value = 180
+                Tick(ca.TimerCA)
+                Assert.False(ca.Visible)
+            End Sub)
     End Sub
 
     <Fact>
@@ -79,11 +74,11 @@ Public Class LicenceTests
         strErrorMessage = "この対訳君は、同時使用可能なライセンス数を" & vbCrLf & "オーバーしています。"
         Dim label As String = Nothing
         OnUi(Sub()
-                 Forms.frmB_ViolateMessage.Show()
-                 ' What the window manager raises when the message comes to the front; Xvfb has none.
-                 GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.frmB_ViolateMessage, {EventArgs.Empty})
-                 label = Forms.frmB_ViolateMessage.Label1.Text
-             End Sub)
+                Forms.frmB_ViolateMessage.Show()
+                ' What the window manager raises when the message comes to the front; Xvfb has none.
+                GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.frmB_ViolateMessage, {EventArgs.Empty})
+                label = Forms.frmB_ViolateMessage.Label1.Text
+            End Sub)
         Assert.Equal(strErrorMessage, label)
     End Sub
 

@@ -7,21 +7,16 @@ Public Class StartTests
     <Fact>
     Public Sub BarStartsAtBottomLeftOnTopWithBothProducts()
         Install()
-        OnUi(Sub()
-                 Dim bar As frmA_Start = StartBar()
-                 Try
-                     Assert.Empty(Messages)
-                     Assert.True(bar.Visible)
-                     Assert.Equal(New Point(0, Screen.PrimaryScreen.WorkingArea.Height - bar.Height), bar.Location)
-                     Assert.True(bar.TopMost)
-                     Assert.True(bar.btn1_1CheckAlign.Enabled)
-                     Assert.True(bar.btn1_2TaiyakuMain.Enabled)
-                     Assert.True(bar.btn2_TaiyakuUtility.Enabled)
-                     Assert.Same(bar.CTMS5_1_2, bar.NotifyIcon1.ContextMenuStrip)
-                 Finally
-                     CloseBar(bar)
-                 End Try
-             End Sub)
+        WithBar(Sub(bar)
+            Assert.Empty(Messages)
+            Assert.True(bar.Visible)
+            Assert.Equal(New Point(0, Screen.PrimaryScreen.WorkingArea.Height - bar.Height), bar.Location)
+            Assert.True(bar.TopMost)
+            Assert.True(bar.btn1_1CheckAlign.Enabled)
+            Assert.True(bar.btn1_2TaiyakuMain.Enabled)
+            Assert.True(bar.btn2_TaiyakuUtility.Enabled)
+            Assert.Same(bar.CTMS5_1_2, bar.NotifyIcon1.ContextMenuStrip)
+        End Sub)
     End Sub
 
     <Fact>

@@ -127,6 +127,18 @@ Module TestHelper
         Return bar
     End Function
 
+    ''' <summary>Starts the bar on a thread of its own, runs body with it, then closes it.</summary>
+    Public Sub WithBar(ByVal body As Action(Of frmA_Start))
+        OnUi(Sub()
+                 Dim bar As frmA_Start = StartBar()
+                 Try
+                     body(bar)
+                 Finally
+                     CloseBar(bar)
+                 End Try
+             End Sub)
+    End Sub
+
     ''' <summary>Stops the bar's port 9000 listener, which lives as long as the process, and closes the bar.</summary>
     Public Sub CloseBar(ByVal bar As frmA_Start)
         Dim fld As FieldInfo = GetType(frmA_Start).GetField("server", BindingFlags.NonPublic Or BindingFlags.Instance)
