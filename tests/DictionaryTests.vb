@@ -3,15 +3,6 @@ Imports CATStarterR.Module1
 ''' <summary>Jobs 8 to 10: finding, adding and removing dictionaries.</summary>
 Public Class DictionaryTests
 
-    Public Shared Function Lines(ByVal f As String) As String()
-        Return File.ReadAllLines(strTayPath & f, Text.Encoding.Default)
-    End Function
-
-    ''' <summary>The rows of a list, column texts joined by "|".</summary>
-    Public Shared Function Rows(ByVal list As ListView) As List(Of String)
-        Return list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text.TrimEnd()))).ToList()
-    End Function
-
     ''' <summary>
     ''' Opens the dictionary menu as the hub does, picks a choice and presses Next; the folder
     ''' picker, when it shows, takes strSelectedFolder. When frmA123_DicSearchR lists, the rows that

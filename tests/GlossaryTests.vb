@@ -35,7 +35,7 @@ Public Class GlossaryTests
                            End Function,
                            Sub()
                                Dim screen As frmA1_4_TaySearchR = Forms.frmA1_4_TaySearchR
-                               For Each row As String In DictionaryTests.Rows(screen.ListView1)
+                               For Each row As String In Rows(screen.ListView1)
                                    listed.Add(row.Substring(0, row.LastIndexOf("|")))
                                Next
                                For Each item As ListViewItem In screen.ListView1.Items
@@ -63,7 +63,7 @@ Public Class GlossaryTests
         ' The space is kept as ")]_SP_[(", and name and location are joined with "".
         Dim stored As String = dest & "/Samples/User)]_SP_[(Glossaries\"
         Assert.Equal({"[UserTaiyaku]", stored & "Glossary1", "[UserTaiyaku]", stored & "Glossary2", "EndOfPref"},
-                     DictionaryTests.Lines("/初期設定/taipath"))
+                     Lines("/初期設定/taipath"))
     End Sub
 
     <Fact>
@@ -75,7 +75,7 @@ Public Class GlossaryTests
         Assert.Equal({"Glossary1|ユーザー対訳集|" & s, "Glossary2|ユーザー対訳集|" & s},
                      ThroughGlossaryMenu(Function(m) m.rbn1AllAuto, Function(r) r.StartsWith("Glossary2|")))
         Assert.Equal({"[UserTaiyaku]", dest & "/Samples/User)]_SP_[(Glossaries\Glossary2", "EndOfPref"},
-                     DictionaryTests.Lines("/初期設定/taipath"))
+                     Lines("/初期設定/taipath"))
     End Sub
 
     <Fact>
@@ -87,7 +87,7 @@ Public Class GlossaryTests
                      ThroughGlossaryMenu(Function(m) m.rbn3DeleteDic, Function(r) r.StartsWith("Glossary1|")))
         Assert.Contains("ユーザー対訳集の削除:ユーザー対訳集の登録を削除しました。", Messages)
         Assert.Equal({"[UserTaiyaku]", dest & "/Samples/User)]_SP_[(Glossaries\Glossary2", "EndOfPref"},
-                     DictionaryTests.Lines("/初期設定/taipath"))
+                     Lines("/初期設定/taipath"))
     End Sub
 
     <Fact>

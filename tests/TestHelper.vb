@@ -10,10 +10,8 @@ Imports System.Reflection
 Module TestHelper
 
     Public ReadOnly Root As String = FindRoot()
-    ''' <summary>The texts of the message boxes answered, in order.</summary>
+    ''' <summary>The texts of the message boxes answered (with OK), in order.</summary>
     Public Messages As New List(Of String)
-    ''' <summary>How the next message boxes are answered.</summary>
-    Public Answer As DialogResult = DialogResult.OK
 
     Private Function FindRoot() As String
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory
@@ -41,8 +39,17 @@ Module TestHelper
         Module1.strTayPath = Module1.InstallFolderReadTay(Nothing)
         Module1.No0_Main()
         Messages.Clear()
-        Answer = DialogResult.OK
         Return dest
+    End Function
+
+    ''' <summary>The lines of one of 対訳君's settings files, read as the program reads them.</summary>
+    Public Function Lines(ByVal f As String) As String()
+        Return File.ReadAllLines(Module1.strTayPath & f, Text.Encoding.Default)
+    End Function
+
+    ''' <summary>The rows of a list, column texts joined by "|".</summary>
+    Public Function Rows(ByVal list As ListView) As List(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text.TrimEnd()))).ToList()
     End Function
 
     ''' <summary>Runs body on a new STA thread, so that the forms' default instances are new.</summary>
@@ -77,7 +84,7 @@ Module TestHelper
             If f.GetType().Name = "MessageBoxForm" AndAlso Not f.InvokeRequired AndAlso f.Visible Then
                 Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Messages.Add(f.Text & ":" & CStr(fld.GetValue(f)))
-                f.DialogResult = Answer
+                f.DialogResult = DialogResult.OK
             End If
         Next
     End Sub
