@@ -12,6 +12,7 @@ Public Class BarTests
         Dim tay As String = Install() & "/Taiyaku"
         WithBar(Sub(bar)
             bar.btn1_2TaiyakuMain.PerformClick()
+            Assert.False(WaitFor(Function() bar.Process1.HasExited, 5), "the stand-in Taiyaku.exe ended by itself")
             Assert.True(File.Exists(tay & "/jsd/GN/CATALOGS"))
             Assert.Equal(File.ReadAllBytes(tay & "/lanvato/JE/SYSJE.dat"), File.ReadAllBytes(tay & "/jsd/JE/CATALOGS"))
             Assert.True(File.Exists(tay & "/jsd/GN/GENIUS/DATA/HONMON"))
