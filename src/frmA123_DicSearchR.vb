@@ -2467,7 +2467,7 @@ step2:
 
             frmA1_3DicAddComplete.Text = "辞書の追加"
             frmA1_3DicAddComplete.lblA1_3.Text = " 辞書を追加しました。"
-            Call frmA1_3DicAddComplete.ShowDialog()
+            Call frmA1_3DicAddComplete.Show()
             Button1.Visible = True
             Button2.Visible = True
             btnBack.Enabled = True

@@ -16,6 +16,17 @@ Public Class frmA1_TaiyakuUtility
         frmB_Succeed.Show()
     End Sub
 
+    ''' <summary>
+    ''' Mono は、自分を隠して終わったダイアログが無効にした画面を、閉じたときにしか有効に戻さない。
+    ''' この画面に戻ったら、スタートバーのほかの画面を有効に戻す。
+    ''' </summary>
+    Private Sub frmA1_TaiyakuUtility_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
+        For Each f As Form In Application.OpenForms
+            If Not TypeOf f Is frmA_Start Then f.Enabled = True
+        Next
+    End Sub
+
     Private Sub btn4_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn4_Close.Click
         Me.Close()
     End Sub

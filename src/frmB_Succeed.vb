@@ -121,8 +121,8 @@ Public Class frmB_Succeed
 
         frmA1_3DicAddComplete.Text = "設定の保存"
         frmA1_3DicAddComplete.lblA1_3.Text = "対訳君の設定を保存しました。"
-        ' Blocks until the dialog closes, so the cursor stays busy meanwhile.
-        frmA1_3DicAddComplete.ShowDialog()
+        ' Shown modeless: its FormClosing closes this form, which a modal dialog would have disabled.
+        frmA1_3DicAddComplete.Show()
 
         Cursor = Cursors.Default
 

@@ -6,11 +6,21 @@ Public Class DictionaryTests
     ''' <summary>
     ''' Opens the dictionary menu as the hub does, picks a choice and presses Next; the folder
     ''' picker, when it shows, takes strSelectedFolder. When frmA123_DicSearchR lists, the rows that
-    ''' check picks are checked and Next is pressed. Returns the rows listed.
+    ''' check picks are checked and Next is pressed. Returns the rows listed, or the titles of the
+    ''' not-found screen and of its help page.
     ''' </summary>
     Private Shared Function ThroughDictionaryMenu(ByVal choose As Func(Of frmA123_Dictionary, RadioButton), ByVal check As Func(Of String, Boolean)) As List(Of String)
         Dim listed As New List(Of String)
         OnUi(Sub()
+                 WhenReady(Function() Shown(Of frmA1_3y)() IsNot Nothing,
+                           Sub()
+                               listed.Add(Forms.frmA1_3y.Text)
+                               Forms.frmA1_3y.btnWith.PerformClick()
+                               ' Its Load reads the address from DicExplainPath.txt; Mono has no engine to show it.
+                               If Forms.frmA1_2xWithDictionary.Visible Then listed.Add(Forms.frmA1_2xWithDictionary.Text)
+                               Forms.frmA1_2xWithDictionary.Close()
+                               Forms.frmA1_3y.btnCompleted.PerformClick()
+                           End Sub)
                  WhenReady(Function() Shown(Of frmA123_DicFolderSel)() IsNot Nothing,
                            Sub()
                                ' As btnFolderSelect_Click leaves it once a folder passes its checks.
@@ -30,15 +40,13 @@ Public Class DictionaryTests
                                    item.Checked = check(listed(item.Index))
                                Next
                                screen.btnNext.PerformClick()
-                               ' Under Mono a form does not close while another modal form is
-                               ' active, so closing the complete dialog leaves this one open.
-                               If Not screen.IsDisposed AndAlso screen.Visible Then screen.btnCancel2.PerformClick()
                            End Sub)
                  Forms.frmA1_TaiyakuUtility.Show()
                  Forms.frmA1_TaiyakuUtility.btn1_Dictionary.PerformClick()
                  WaitFor(Function() Forms.frmA123_Dictionary.Visible)
                  choose(Forms.frmA123_Dictionary).Checked = True
                  Forms.frmA123_Dictionary.btnNext.PerformClick()
+                 AssertBackAtHub()
              End Sub)
         Return listed
     End Function
@@ -111,23 +119,7 @@ Public Class DictionaryTests
         Dim dest As String = Install()
         Directory.CreateDirectory(dest & "/empty")
         strSelectedFolder = dest & "/empty"
-        Dim title As String = Nothing
-        Dim page As String = Nothing
-        OnUi(Sub()
-                 WhenReady(Function() Shown(Of frmA1_3y)() IsNot Nothing,
-                           Sub()
-                               title = Forms.frmA1_3y.Text
-                               Forms.frmA1_3y.btnWith.PerformClick()
-                               ' Its Load reads the address from DicExplainPath.txt; Mono has no engine to show it.
-                               If Forms.frmA1_2xWithDictionary.Visible Then page = Forms.frmA1_2xWithDictionary.Text
-                               Forms.frmA1_2xWithDictionary.Close()
-                               Forms.frmA1_3y.btnCompleted.PerformClick()
-                           End Sub)
-                 strOptionSelected = "手動"
-                 Forms.frmA123_DicSearchR.ShowDialog()
-             End Sub)
-        Assert.Equal("辞書の検索", title)
-        Assert.Equal("辞書について", page)
+        Assert.Equal({"辞書の検索", "辞書について"}, ThroughDictionaryMenu(Function(m) m.rbn2FolderSelect, Function(r) True))
     End Sub
 
     <Fact>

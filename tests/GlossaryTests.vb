@@ -46,6 +46,7 @@ Public Class GlossaryTests
                  Forms.frmA1_TaiyakuUtility.Show()
                  Forms.frmA1_TaiyakuUtility.btn2_Taiyakushu.PerformClick()
                  WaitFor(Function() Shown(Of frmA1_4_TaySearchR)() Is Nothing And Shown(Of frmA1_3DicAddComplete)() Is Nothing)
+                 AssertBackAtHub()
              End Sub)
         Return listed
     End Function

@@ -119,6 +119,12 @@ Module TestHelper
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) Not f.InvokeRequired AndAlso f.Visible)
     End Function
 
+    ''' <summary>A utility job ends back at the hub: every other screen closed, the hub usable.</summary>
+    Public Sub AssertBackAtHub()
+        Assert.Equal({"対訳君ユーティリティ"}, Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.InvokeRequired AndAlso f.Visible).Select(Function(f) f.Text))
+        Assert.True(Forms.frmA1_TaiyakuUtility.Enabled, "the hub is back but disabled")
+    End Sub
+
     ''' <summary>The forms' default instances, as the program's code reaches them.</summary>
     Public ReadOnly Property Forms As Global.CATStarterR.My.MyProject.MyForms
         Get

@@ -45,15 +45,13 @@ Public Class UtilityTests
 
     Private Shared Sub Save()
         OnUi(Sub()
-                 Dim closed As Boolean = False
-                 WhenReady(Function() Shown(Of frmA1_3DicAddComplete)() IsNot Nothing,
-                           Sub()
-                               closed = Forms.frmA1_3DicAddComplete.lblA1_3.Text = "対訳君の設定を保存しました。"
-                               Forms.frmA1_3DicAddComplete.btn1_FormClose.PerformClick()
-                           End Sub)
-                 Forms.frmB_Succeed.Show()
+                 Forms.frmA1_TaiyakuUtility.Show()
+                 Forms.frmA1_TaiyakuUtility.btn3_Succeed.PerformClick()
                  Forms.frmB_Succeed.btn1_Reserve.PerformClick()
-                 Assert.True(closed, String.Join(vbLf, Messages))
+                 Dim done As frmA1_3DicAddComplete = Shown(Of frmA1_3DicAddComplete)()
+                 Assert.True(done IsNot Nothing AndAlso done.lblA1_3.Text = "対訳君の設定を保存しました。", String.Join(vbLf, Messages))
+                 done.btn1_FormClose.PerformClick()
+                 AssertBackAtHub()
              End Sub)
     End Sub
 
