@@ -12,15 +12,7 @@ Public Class DictionaryTests
     Private Shared Function ThroughDictionaryMenu(ByVal choose As Func(Of frmA123_Dictionary, RadioButton), ByVal check As Func(Of String, Boolean)) As List(Of String)
         Dim listed As New List(Of String)
         OnUi(Sub()
-                 WhenReady(Function() Shown(Of frmA1_3y)() IsNot Nothing,
-                           Sub()
-                               listed.Add(Forms.frmA1_3y.Text)
-                               Forms.frmA1_3y.btnWith.PerformClick()
-                               ' Its Load reads the address from DicExplainPath.txt; Mono has no engine to show it.
-                               If Forms.frmA1_2xWithDictionary.Visible Then listed.Add(Forms.frmA1_2xWithDictionary.Text)
-                               Forms.frmA1_2xWithDictionary.Close()
-                               Forms.frmA1_3y.btnCompleted.PerformClick()
-                           End Sub)
+                 AnswerNotFound(listed)
                  WhenReady(Function() Shown(Of frmA123_DicFolderSel)() IsNot Nothing,
                            Sub()
                                ' As btnFolderSelect_Click leaves it once a folder passes its checks.

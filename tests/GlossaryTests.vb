@@ -6,17 +6,13 @@ Public Class GlossaryTests
     ''' <summary>
     ''' Opens the glossary menu from the hub, picks a choice and presses Next; the folder picker,
     ''' when it shows, takes strSelectedFolder. When frmA1_4_TaySearchR lists, the rows that check
-    ''' picks are checked and Next is pressed; a not-found screen is recorded and closed. Returns the
-    ''' rows listed, less their dates.
+    ''' picks are checked and Next is pressed. Returns the rows listed, less their dates, or the titles
+    ''' of the not-found screen and of its help page.
     ''' </summary>
     Private Shared Function ThroughGlossaryMenu(ByVal choose As Func(Of frmA1_4List, RadioButton), ByVal check As Func(Of String, Boolean)) As List(Of String)
         Dim listed As New List(Of String)
         OnUi(Sub()
-                 WhenReady(Function() Shown(Of frmA1_3y)() IsNot Nothing,
-                           Sub()
-                               listed.Add(Forms.frmA1_3y.Text)
-                               Forms.frmA1_3y.btnCompleted.PerformClick()
-                           End Sub)
+                 AnswerNotFound(listed)
                  WhenReady(Function() Shown(Of frmA1_4List)() IsNot Nothing,
                            Sub()
                                choose(Forms.frmA1_4List).Checked = True
@@ -96,7 +92,7 @@ Public Class GlossaryTests
         Dim dest As String = Install()
         Directory.CreateDirectory(dest & "/empty")
         DriveTable = {dest & "/empty/"}
-        Assert.Equal({"対訳集の検索"}, ThroughGlossaryMenu(Function(m) m.rbn1AllAuto, Function(r) True))
+        Assert.Equal({"対訳集の検索", "対訳集について"}, ThroughGlossaryMenu(Function(m) m.rbn1AllAuto, Function(r) True))
         Assert.Empty(ThroughGlossaryMenu(Function(m) m.rbn3DeleteDic, Function(r) True))
         Assert.Equal({"ユーザー対訳集の削除:ユーザー対訳集がありません。処理を終了します。"}, Messages)
     End Sub

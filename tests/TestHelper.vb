@@ -119,6 +119,22 @@ Module TestHelper
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) Not f.InvokeRequired AndAlso f.Visible)
     End Function
 
+    ''' <summary>
+    ''' When the not-found screen (frmA1_3y) shows, adds its title and that of its help page to
+    ''' titles, then presses 完了.
+    ''' </summary>
+    Public Sub AnswerNotFound(ByVal titles As List(Of String))
+        WhenReady(Function() Shown(Of frmA1_3y)() IsNot Nothing,
+                  Sub()
+                      titles.Add(Forms.frmA1_3y.Text)
+                      Forms.frmA1_3y.btnWith.PerformClick()
+                      ' Its Load reads the address from DicExplainPath.txt or TaiExplainPath.txt; Mono has no engine to show it.
+                      If Forms.frmA1_2xWithDictionary.Visible Then titles.Add(Forms.frmA1_2xWithDictionary.Text)
+                      Forms.frmA1_2xWithDictionary.Close()
+                      Forms.frmA1_3y.btnCompleted.PerformClick()
+                  End Sub)
+    End Sub
+
     ''' <summary>A utility job ends back at the hub: every other screen closed, the hub usable.</summary>
     Public Sub AssertBackAtHub()
         Assert.Equal({"対訳君ユーティリティ"}, Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.InvokeRequired AndAlso f.Visible).Select(Function(f) f.Text))
