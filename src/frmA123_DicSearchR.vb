@@ -1017,7 +1017,8 @@ Public Class frmA123_DicSearchR
 
     ''' <summary>
     ''' Looks at every folder named DATA. A folder is listed when its sibling INDEX(WIN) holds all
-    ''' six index files. The row name is the folder that holds DATA, and so is the location.
+    ''' six index files or, with no INDEX(WIN), when one of its .txt files has "■" among its first
+    ''' eleven characters. The row name is the folder that holds DATA, and so is the location.
     ''' </summary>
     Private Sub No3_USERDic(ByVal strSelectedFolder)
 #Region "変数設定"
@@ -1057,7 +1058,9 @@ Public Class frmA123_DicSearchR
             If k2 = String.Empty Then
             Else
                 k1 = String.Empty
-                k1 = k1 & k2 & vbCrLf
+                k1 = k1 & k2
+                errProblem = False
+                blnIswordText = False
 
 
                 If Directory.Exists(k1 & "\HONMON") Then
@@ -1065,10 +1068,9 @@ Public Class frmA123_DicSearchR
                 ElseIf Directory.Exists(k1 & "\HONMONF") Then
 
                 Else
-                    ' k1 ends with the CR LF appended above. Cutting six characters removes that
-                    ' line break and the folder name "DATA", leaving the trailing backslash.
-                    ' Example: "D:\Dic\Foo\DATA" plus CR LF gives "D:\Dic\Foo\INDEX(WIN)".
-                    ff1 = k1.Substring(0, k1.Length - 6)
+                    ' Cutting four characters removes the folder name "DATA", leaving the trailing
+                    ' backslash. Example: "D:\Dic\Foo\DATA" gives "D:\Dic\Foo\INDEX(WIN)".
+                    ff1 = k1.Substring(0, k1.Length - 4)
                     ff1 = ff1 & "INDEX(WIN)"
                     If Directory.Exists(ff1) Then
                         S40 = 0
@@ -1077,7 +1079,7 @@ Public Class frmA123_DicSearchR
 
                             Else
                                 errProblem = True
-                                Exit Sub
+                                Exit Do
                             End If
                             S40 = S40 + 1
                         Loop Until S40 > 5
@@ -1090,23 +1092,24 @@ Public Class frmA123_DicSearchR
                             s40 = 0
                             s40 = 0
                             Do
-                                If ChrW(s40) = "■" Then
+                                If ChrW(SRead.Read()) = "■" Then
                                     blnIswordText = True
                                     errProblem = True
                                     Exit Do
                                 End If
                                 s40 = s40 + 1
                             Loop Until s40 > 10
+                            SRead.Close()
                             If errProblem = True Then
-                                Exit Sub
+                                Exit For
                             End If
                         Next
                         On Error GoTo 0
                     End If
 
-                    ' s40 and S40 are one variable, because Visual Basic names ignore case. Only
-                    ' the INDEX(WIN) check can leave it at exactly 6, and only after all six files
-                    ' were found. The text-file loop ends at 11 or leaves the method.
+                    ' s40 and S40 are one variable, because Visual Basic names ignore case. The
+                    ' INDEX(WIN) check leaves it at exactly 6 only after all six files were found.
+                    ' The text-file loop sets blnIswordText when it finds "■".
                     If S40 = 6 Or blnIswordText = True Then
                         S40 = 0
                         intJisho = intJisho + 1                 '見つかったら１辞書扱いにする

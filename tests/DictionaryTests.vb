@@ -52,6 +52,11 @@ Public Class DictionaryTests
     Public Sub FolderSearchListsEachKindAndAddsThemToBothFiles()
         Dim dest As String = Install()
         Dim s As String = dest & "/Samples"
+        ' A DATA folder whose INDEX(WIN) lacks five of the six index files, searched first: it is
+        ' left out, and the search goes on.
+        Directory.CreateDirectory(s & "/DATA")
+        Directory.CreateDirectory(s & "/INDEX(WIN)")
+        File.WriteAllText(s & "/INDEX(WIN)/backward", "")
         Dim listed As List(Of String) = AddFromSamples(dest)
         Assert.Equal({"見本英和辞典|EPWING|" & s & "/EPWING",
                       "見本和英辞典|EPWING|" & s & "/EPWING",
