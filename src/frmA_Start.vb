@@ -121,6 +121,7 @@ Public Class frmA_Start
   'ExeVersion緊急対応：最新版
   '****************************
   Public Shared Function TaiyakuExeClose(ByVal taiyakuOpen As String)
+    taiyakuOpen = ""
     For Each ptym As Process In System.Diagnostics.Process.GetProcessesByName("Taiyaku")
       taiyakuOpen = ptym.MainWindowTitle
       If taiyakuOpen = "Taiyaku" Then Exit For
@@ -135,8 +136,9 @@ Public Class frmA_Start
   'ExeVersion緊急対応：最新版
   '****************************
   Public Shared Function CAExeClose(ByVal CAOpen As String)
+    CAOpen = ""
     For Each ptyc As Process In System.Diagnostics.Process.GetProcessesByName("CheckAlign")
-      CAOpen = ptyc.MainWindowTitle.Substring(1, 10)
+      CAOpen = Mid(ptyc.MainWindowTitle, 2, 10)
       If CAOpen = "CheckAlign" Then Exit For
     Next ptyc
     If CAOpen = "" Then CAOpen = "OK"

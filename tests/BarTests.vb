@@ -122,6 +122,8 @@ Public Class BarTests
     Public Sub QuitClosesTheBar()
         Install()
         WithBar(Sub(bar)
+            ' As an earlier look left it when it found a 対訳君 that has since ended.
+            GetType(frmA_Start).GetField("taiyakuOpen", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(bar, "Taiyaku")
             bar.btn5_2.PerformClick()
             Assert.True(WaitFor(Function() Not bar.Visible))
             Assert.False(bar.NotifyIcon1.Visible)

@@ -31,6 +31,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ACheckAlignAlreadyRunningEndsTheStartWithItsMessage()
+        Dim dest As String = Install()
+        ' A CheckAlign process with no window, whose title Mono gives as "null".
+        File.Copy("/bin/sleep", dest & "/CheckAlign/CheckAlign")
+        Dim running As Process = Process.Start(dest & "/CheckAlign/CheckAlign", "60")
+        Try
+            OnUi(Sub()
+                     Dim bar As frmA_Start = StartBar()
+                     Assert.Contains(Messages, Function(m) m.Contains("が既に立ち上がっています"))
+                     Assert.False(bar.Visible)
+                 End Sub)
+        Finally
+            running.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OsVersionAndInstallFoldersComeFromTheSystemAndRegistry()
         Dim dest As String = Install()
         Assert.Equal(0, OsVersion())
