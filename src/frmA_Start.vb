@@ -746,6 +746,7 @@ Public Class frmA_Start
     Dim strLine As String = sReader.ReadLine
 
     While strLine IsNot Nothing
+      If i = UBound(strData) Then ReDim Preserve strData(i * 2)
       strData(i) = strLine
       strLine = sReader.ReadLine
 
