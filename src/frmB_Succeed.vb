@@ -129,9 +129,8 @@ Public Class frmB_Succeed
     End Sub
 
     Private Sub btn2_Recovery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn2_Recovery.Click
-        ' A failing statement is skipped and the next one runs, so a failed delete still proceeds
-        ' to the copy.
-        On Error Resume Next
+        ' A failing delete or copy ends the restore with a message instead of the complete screen.
+        On Error GoTo ErrRecovery
 
 
         Select Case intOSVersion
@@ -254,8 +253,10 @@ Recovery:
 
         ' Closing runs FormClosing, which shows frmA1_TaiyakuUtility.
         Me.Close()
+        Exit Sub
 
-
+ErrRecovery:
+        MsgBox("対訳君の設定を復元できませんでした。" + vbCr + Err.Description)
     End Sub
 
     Private Sub frmB_Succeed_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

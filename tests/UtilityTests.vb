@@ -80,6 +80,21 @@ Public Class UtilityTests
         Assert.StartsWith("設定復元の確認:", Messages.Single())
         Assert.Equal("changed", File.ReadAllText(tay & "/初期設定/dicpath"))
         Assert.Equal("changed", File.ReadAllText(tay & "/IMAGE/dicpathAlter"))
+
+        ' A backup that lacks dicpathAlter: the restore says it failed, and shows no complete screen.
+        File.Delete(backup & "/IMAGE_BKUP/dicpathAlter")
+        Dim completed As Boolean = False
+        OnUi(Sub()
+                 WhenReady(Function() Shown(Of frmA1_3DicAddComplete)() IsNot Nothing,
+                           Sub()
+                               completed = True
+                               Forms.frmA1_3DicAddComplete.Close()
+                           End Sub)
+                 Forms.frmB_Succeed.Show()
+                 Forms.frmB_Succeed.btn2_Recovery.PerformClick()
+             End Sub)
+        Assert.False(completed)
+        Assert.Contains("対訳君の設定を復元できませんでした。", Messages.Last())
     End Sub
 
     <Fact>
