@@ -34,8 +34,8 @@ EHEND_Load:
             TimerTay.Stop()
             Me.Close()
         End If
-        ' The \ and Mod operators bind before the minus; at Value 130 this shows 0 分 51 秒.
-        Label1.Text = ErrorMessage_Tai & Chr(13) & Chr(10) & "あと、" & 2 - ProgressBarTay.Value \ 60 & " 分 " & 61 - ProgressBarTay.Value Mod 60 & " 秒後に対訳君をシャットダウンします。"
+        ' At Value 130 this shows the 50 seconds left as 0 分 50 秒.
+        Label1.Text = ErrorMessage_Tai & Chr(13) & Chr(10) & "あと、" & (180 - ProgressBarTay.Value) \ 60 & " 分 " & (180 - ProgressBarTay.Value) Mod 60 & " 秒後に対訳君をシャットダウンします。"
 
         '進捗バーの現在値を1増やす
         ProgressBarTay.Value = ProgressBarTay.Value + 1

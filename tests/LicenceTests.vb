@@ -53,7 +53,7 @@ Public Class LicenceTests
                 tay.Show()
                 tay.ProgressBarTay.Value = 130
                 Tick(tay.TimerTay)
-                Assert.Equal(ErrorMessage_Tai & vbCrLf & "あと、0 分 51 秒後に対訳君をシャットダウンします。", tay.Label1.Text)
+                Assert.Equal(ErrorMessage_Tai & vbCrLf & "あと、0 分 50 秒後に対訳君をシャットダウンします。", tay.Label1.Text)
                 tay.ProgressBarTay.Value = 180
                 Tick(tay.TimerTay)
                 Assert.False(tay.Visible)
@@ -62,7 +62,7 @@ Public Class LicenceTests
                 ca.Show()
                 ca.ProgressBarCA.Value = 75
                 Tick(ca.TimerCA)
-                Assert.Equal(ErrorMessage_CA & vbCrLf & "あと、1 分 46 秒後にCheckAlignをシャットダウンします。", ca.Label1.Text)
+                Assert.Equal(ErrorMessage_CA & vbCrLf & "あと、1 分 45 秒後にCheckAlignをシャットダウンします。", ca.Label1.Text)
                 ca.ProgressBarCA.Value = 180
                 Tick(ca.TimerCA)
                 Assert.False(ca.Visible)
