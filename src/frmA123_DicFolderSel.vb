@@ -161,6 +161,7 @@ Public Class frmA123_DicFolderSel
                     End If
                 Case 1, 2   'Win7  64bit
                     If (strSelectedFolder <> DriveTable(i) & "WINDOWS") AndAlso _
+                    (strSelectedFolder <> DriveTable(i) & "Windows") AndAlso _
                     (strSelectedFolder <> DriveTable(i) & "System Volume Information") AndAlso _
                     (strSelectedFolder <> DriveTable(i) & "MSOCache") AndAlso _
                     (strSelectedFolder <> DriveTable(i) & "Intel") AndAlso _

@@ -658,6 +658,8 @@ Public Class frmA123_DicSearchR
                             Case 1, 2
                                 If d1 = DriveTable(d0) + "WINDOWS" Then
 
+                                ElseIf d1 = DriveTable(d0) + "Windows" Then
+
                                 ElseIf d1 = DriveTable(d0) + "System Volume Information" Then
 
                                 ElseIf d1 = DriveTable(d0) + "MSOCache" Then

@@ -151,6 +151,7 @@ Public Class frmA1_4_TayFolderSel
                 ' match exactly.
                 Case 1, 2 'Win7,8
                     If strSelectedFolder = DriveTable(intCountC) & "WINDOWS" _
+                    Or strSelectedFolder = DriveTable(intCountC) & "Windows" _
                     Or strSelectedFolder = DriveTable(intCountC) & "System Volume Information" _
                     Or strSelectedFolder = DriveTable(intCountC) & "MSOCache" _
                     Or strSelectedFolder = DriveTable(intCountC) & "Intel" _

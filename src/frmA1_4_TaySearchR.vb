@@ -406,6 +406,7 @@ Err72:
                                 End If
                             Case 1, 2   'Win7,8
                                 If SubFolder <> DriveTable(d0) & "WINDOWS" And _
+                                    SubFolder <> DriveTable(d0) & "Windows" And _
                                     SubFolder <> DriveTable(d0) & "System Volume Information" And _
                                     SubFolder <> DriveTable(d0) & "MSOCache" And _
                                     SubFolder <> DriveTable(d0) & "Intel" And _
