@@ -1630,7 +1630,7 @@ Public Class frmA123_DicSearchR
     ''' <summary>
     ''' Returns every file matching strPattern in strSelectedFolder and in all its subfolders. A
     ''' folder with the System attribute is skipped, together with everything under it. A hidden
-    ''' folder is set to Normal while it is searched and is set back to Hidden afterwards. When
+    ''' folder is set to Normal while it is searched and gets its attributes back afterwards. When
     ''' nothing matches, the result has no elements. When the search is cancelled, the result holds
     ''' one string made of a single space, and callers check blnDicSerchCancel right after the call.
     ''' The function is Shared and checks the cancel flag on entry at every level, so a cancel makes
@@ -1683,7 +1683,7 @@ Public Class frmA123_DicSearchR
                 End If
 
                 If strRealPath = "H" Then
-                    File.SetAttributes(Folder, FileAttributes.Hidden)
+                    File.SetAttributes(Folder, fa)
                     strRealPath = ""
                 End If
             End If
@@ -1743,7 +1743,7 @@ step1:
                     cll.AddRange(dirs)
                 End If
                 If strRealPath = "H" Then
-                    File.SetAttributes(Folder, FileAttributes.Hidden)
+                    File.SetAttributes(Folder, fa)
                     strRealPath = ""
                 End If
             End If

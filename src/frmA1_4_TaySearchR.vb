@@ -757,8 +757,8 @@ Err72:
                        FileAttributes.Normal)
 
                     ' Hidden folders are set to Normal while the folders below them are searched,
-                    ' then Hidden is put back. isHidden is cleared so the next sibling starts
-                    ' unmarked.
+                    ' then their attributes are put back. isHidden is cleared so the next sibling
+                    ' starts unmarked.
                     isHidden = "H"
 
                 End If
@@ -777,7 +777,7 @@ Err72:
                 If isHidden = "H" Then
                     'フォルダーにファイル属性"隠し"を戻す
 
-                    System.IO.File.SetAttributes(dir, FileAttributes.Hidden)
+                    System.IO.File.SetAttributes(dir, attribs)
                     isHidden = ""
 
                 End If
@@ -855,7 +855,7 @@ Err72:
                 If isHidden = "H" Then
                     'フォルダーにファイル属性"隠し"を戻す
 
-                    System.IO.File.SetAttributes(dir, FileAttributes.Hidden)
+                    System.IO.File.SetAttributes(dir, attribs)
                     isHidden = ""
 
                 End If
