@@ -631,11 +631,9 @@ Err72:
                     utmapReader.Close()
 
                     '登録辞書種別確認"DWJ"
-                    strLine1 = strLine1.Substring(0, 6)
-                    ' A first line shorter than six characters, or an empty file that makes
-                    ' ReadLine give Nothing, throws here.
-                    strLine2 = strLine2.Substring(0, 6)
-                    strLine3 = strLine3.Substring(0, 6)
+                    strLine1 = Mid(strLine1, 1, 6)
+                    strLine2 = Mid(strLine2, 1, 6)
+                    strLine3 = Mid(strLine3, 1, 6)
 
                     If strLine1 = "dwj1.0" And strLine2 = "dwj1.0" And strLine3 = "dwj1.0" Then
 
@@ -998,7 +996,7 @@ Err72:
             lineTableNew(e1) = "EndOfPref"
 
             '２つずつ比較して、削除するものと同じものに"1"を付ける
-            For cnt = 2 To e1 - 2 Step 2
+            For cnt = 0 To e1 - 2 Step 2
 
                 ' Any kept pair equal to a checked pair is marked "1", so it is not written.
                 For s1 = 0 To s2 - 2 Step 2
