@@ -1187,6 +1187,7 @@ Public Class frmA123_DicSearchR
                     Dim FileLib As System.IO.StreamReader = _
                         New StreamReader(CStr(s4), System.Text.Encoding.Default)
                     S1 = FileLib.ReadToEnd
+                    FileLib.Close()
 
                     '文字化け対策
                     Dim JISO As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift-jis")
@@ -1397,6 +1398,7 @@ Public Class frmA123_DicSearchR
                         SR1_2.Close()
 
                     Catch ex As Exception
+                        If SR1_2 IsNot Nothing Then SR1_2.Close()
                     End Try
 
                     ' Any failure while parsing ends only this CATALOGS file. Names stored before
