@@ -2276,11 +2276,11 @@ step2:
             Do While LineTableNew(i, 0) IsNot Nothing                  'dicpathの中身を書き出す。
                 LineTableNew(i, 0) = LineTableNew(i, 0).Replace(vbCr, "")
                 LineTableNew(i, 0) = LineTableNew(i, 0).Replace(vbLf, "")
-                If LineTable(i, 0) = "[EPWING]" Then
-                    LineTable(i, 0) = "[EP]"
+                If LineTableNew(i, 0) = "[EPWING]" Then
+                    LineTableNew(i, 0) = "[EP]"
                 End If
-                If LineTable(i, 0) = "LogoVista" Then
-                    LineTable(i, 0) = "[SS-NEW]"
+                If LineTableNew(i, 0) = "LogoVista" Then
+                    LineTableNew(i, 0) = "[SS-NEW]"
                 End If
                 newDicpath_4.WriteLine(LineTableNew(i, 0))
                 i = i + 1
