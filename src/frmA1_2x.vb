@@ -13,7 +13,7 @@ Public Class frmA1_2x
     End Sub
 
     Private Sub btnWithDic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWithDic.Click
-        If Me.Text = "設定復元の確認" Then
+        If Me.Text <> "設定復元の確認" Then
         Else
             blnRecoveryOK = True
             frmA1_2xWithDictionary.Show()
