@@ -109,8 +109,9 @@ Public Class BarTests
         Try
             WithBar(Sub(bar)
                 bar.ToolStripMenuItem3.PerformClick()
+                Assert.True(WaitFor(Function() File.Exists(log)))
                 bar.対訳君ユーザーズサイトToolStripMenuItem1.PerformClick()
-                Assert.True(WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 2))
+                Assert.True(WaitFor(Function() File.ReadAllLines(log).Length = 2))
             End Sub)
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
