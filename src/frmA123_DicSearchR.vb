@@ -1619,8 +1619,11 @@ Public Class frmA123_DicSearchR
 
     Public Sub ProgressBarExe2()
         Dim iTmp As Integer
+        Static intTenths As Integer '0.1ずつ進めるため、端数を呼び出し10回分まで持ち越す
         iTmp = ProgressBar1.Value
-        iTmp = iTmp + 0.1
+        intTenths = intTenths + 1
+        iTmp = iTmp + intTenths \ 10
+        intTenths = intTenths Mod 10
 
         If iTmp >= ProgressBar1.Maximum Then
             iTmp = 0

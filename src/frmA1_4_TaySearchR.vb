@@ -694,7 +694,10 @@ Err72:
 
         Dim intProgressBar As Integer = ProgressBar1.Value
 
-        intProgressBar = intProgressBar + 0.1
+        Static intTenths As Integer '0.1ずつ進めるため、端数を呼び出し10回分まで持ち越す
+        intTenths = intTenths + 1
+        intProgressBar = intProgressBar + intTenths \ 10
+        intTenths = intTenths Mod 10
 
         If intProgressBar >= ProgressBar1.Maximum Then
             intProgressBar = 0
