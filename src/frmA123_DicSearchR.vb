@@ -1089,7 +1089,7 @@ Public Class frmA123_DicSearchR
                         '.txt(テキスト)ファイルチェック
                         On Error Resume Next
                         For Each dd1 In Directory.GetFiles(k1, "*.txt")
-                            SRead = New StreamReader(CStr(dd1), System.Text.Encoding.Default)
+                            SRead = New StreamReader(dd1, System.Text.Encoding.Default)
                             SRead.BaseStream.Seek(0, SeekOrigin.Begin)      '先頭をシークする。
                             s40 = 0
                             s40 = 0
@@ -1185,7 +1185,7 @@ Public Class frmA123_DicSearchR
                 If File.Exists(k3 + "\EXINFO.INI") Then
                     s4 = k2
                     Dim FileLib As System.IO.StreamReader = _
-                        New StreamReader(CStr(s4), System.Text.Encoding.Default)
+                        New StreamReader(s4, System.Text.Encoding.Default)
                     S1 = FileLib.ReadToEnd
                     FileLib.Close()
 
@@ -1446,7 +1446,7 @@ Public Class frmA123_DicSearchR
     ''' </summary>
     Public Sub CodetableRead()
         Dim cf As System.IO.StreamReader = _
-            New StreamReader(CStr(strCATSBarPath) & "\IMAGE\JIS_UTF16_CodeTable.txt", System.Text.Encoding.Default)
+            New StreamReader(strCATSBarPath & "\IMAGE\JIS_UTF16_CodeTable.txt", System.Text.Encoding.Default)
         Dim strLogFileLine As String = cf.ReadLine()                        'コードテーブルファイルをstrLogFileLineへ読み込む。
         Do Until strLogFileLine Is Nothing Or strLogFileLine = "FFFF"
 
@@ -2008,7 +2008,7 @@ step2:
             'Start<dicpathAlterの整理----------------------------------------------------
 
 
-            File.SetAttributes(CStr(strTayPath) & "\IMAGE\dicpathAlter", FileAttributes.Normal)
+            File.SetAttributes(strTayPath & "\IMAGE\dicpathAlter", FileAttributes.Normal)
             ' dicpathAlter is kept hidden, and a StreamWriter cannot overwrite a hidden file. The
             ' attribute is therefore cleared first and set back to Hidden after Close.
             newDicpathAlter = New System.IO.StreamWriter(strTayPath & "\IMAGE\dicpathAlter", False, System.Text.Encoding.Default)
@@ -2041,7 +2041,7 @@ step2:
             Loop
             blnCompleted = True                 'レポート作成をスキップしてスタート画面に戻る処理をする為のコード
             newDicpathAlter.Close()             'ファイルを開放する
-            File.SetAttributes(CStr(strTayPath) & "\IMAGE\dicpathAlter", FileAttributes.Hidden)
+            File.SetAttributes(strTayPath & "\IMAGE\dicpathAlter", FileAttributes.Hidden)
 
             System.Windows.Forms.MessageBox.Show("辞書の登録を削除しました。", "辞書の削除")
             blnCompleted = True
@@ -2457,7 +2457,7 @@ step2:
             dicpathAlterNew(a4, 0) = "[END]"
 
             'dicpathAlter・・・即ち辞書の基準ファイルであるdicpathAlterに新しい辞書群を記録
-            File.SetAttributes(CStr(strTayPath) & "\IMAGE\dicpathAlter", FileAttributes.Normal)
+            File.SetAttributes(strTayPath & "\IMAGE\dicpathAlter", FileAttributes.Normal)
             ' The same hidden-attribute handling as in AdjustDicpath applies here.
             newDicpathAlter_4 = New System.IO.StreamWriter(strTayPath & _
                 "\IMAGE\dicpathAlter", False, System.Text.Encoding.Default)
@@ -2472,7 +2472,7 @@ step2:
             blnCompleted = True
             intJisho = 0
             newDicpathAlter_4.Close()             'ファイルを開放する
-            File.SetAttributes(CStr(strTayPath) & "\IMAGE\dicpathAlter", FileAttributes.Hidden)
+            File.SetAttributes(strTayPath & "\IMAGE\dicpathAlter", FileAttributes.Hidden)
 #End Region
 
             frmA1_3DicAddComplete.Text = "辞書の追加"

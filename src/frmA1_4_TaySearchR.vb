@@ -268,8 +268,7 @@ Public Class frmA1_4_TaySearchR
 
         ' A width of -1 sizes each column to its longest entry.
         For Each column As ColumnHeader In Me.ListView1.Columns
-            Dim obj As Object = CType(column, Object)
-            obj.Width = -1
+            column.Width = -1
         Next
 
         intListWidth = ListView1.Columns(0).Width + ListView1.Columns(1).Width + _
@@ -472,8 +471,7 @@ Err72:
 
 
         For Each column As ColumnHeader In Me.ListView1.Columns
-            Dim obj As Object = CType(column, Object)
-            obj.Width = -1
+            column.Width = -1
         Next
 
         intListWidth = ListView1.Columns(0).Width + ListView1.Columns(1).Width + _
