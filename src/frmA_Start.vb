@@ -184,7 +184,7 @@ Public Class frmA_Start
     '****************************
     strCATSBarPath = InstallFolderReadCATSBar(strCATSBarPath)
     If strCATSBarPath = Nothing Then
-      MessageBox.Show("インストールディレクトリが読み取れないため、" & Chr(13) & "プログラムを起動できません！" _
+      MessageBox.Show("インストールディレクトリが読み取れないため、" & vbCr & "プログラムを起動できません！" _
                                     , "スタート画面の起動:CATSBar", MessageBoxButtons.OK)
       Application.Exit()
       Exit Sub
@@ -220,13 +220,13 @@ Public Class frmA_Start
         '________________________________
         'Tayaku初期設定確認作業
         If System.IO.Directory.Exists(strTayPath & "\初期設定") = False Then
-          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & Chr(13) & _
+          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & vbCr & _
                                   "初期設定フォルダが有りません。終了します。", "スタート画面の起動", MessageBoxButtons.OK)
           Application.Exit()
           Exit Sub
         End If
         If System.IO.Directory.Exists(strTayPath & "\IMAGE") = False Then
-          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & Chr(13) & _
+          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & vbCr & _
                                   "IMAGEフォルダが有りません。終了します。", "スタート画面の起動", MessageBoxButtons.OK)
           Application.Exit()
           Exit Sub
@@ -235,7 +235,7 @@ Public Class frmA_Start
         Dim dicpathAlterF, dicpathF As String
         dicpathAlterF = strTayPath & "\IMAGE\" & "dicpathAlter"
         If System.IO.File.Exists(dicpathAlterF) = False Then
-          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & Chr(13) & _
+          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & vbCr & _
                                   "dicpathAlterが有りません。終了します。", "スタート画面の起動", MessageBoxButtons.OK)
           Application.Exit()
           Exit Sub
@@ -243,7 +243,7 @@ Public Class frmA_Start
 
         dicpathF = strTayPath & "\初期設定\" & "dicpath"
         If System.IO.File.Exists(dicpathF) = False Then
-          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & Chr(13) & _
+          MessageBox.Show(" EPWING辞書の初期化作業中にエラーが起りました。" & vbCr & _
                                   "dicpathが有りません。終了します。", "スタート画面の起動", MessageBoxButtons.OK)
           Application.Exit()
           Exit Sub

@@ -38,7 +38,7 @@ EHEND_Load:
             Me.Close()
         End If
         ' At Value 75 this shows the 105 seconds left as 1 分 45 秒.
-        Label1.Text = ErrorMessage_CA & Chr(13) & Chr(10) & "あと、" & (180 - ProgressBarCA.Value) \ 60 & " 分 " & (180 - ProgressBarCA.Value) Mod 60 & " 秒後にCheckAlignをシャットダウンします。"
+        Label1.Text = ErrorMessage_CA & vbCrLf & "あと、" & (180 - ProgressBarCA.Value) \ 60 & " 分 " & (180 - ProgressBarCA.Value) Mod 60 & " 秒後にCheckAlignをシャットダウンします。"
 
         '進捗バーの現在値を1増やす
         ProgressBarCA.Value = ProgressBarCA.Value + 1

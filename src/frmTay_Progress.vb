@@ -35,7 +35,7 @@ EHEND_Load:
             Me.Close()
         End If
         ' At Value 130 this shows the 50 seconds left as 0 分 50 秒.
-        Label1.Text = ErrorMessage_Tai & Chr(13) & Chr(10) & "あと、" & (180 - ProgressBarTay.Value) \ 60 & " 分 " & (180 - ProgressBarTay.Value) Mod 60 & " 秒後に対訳君をシャットダウンします。"
+        Label1.Text = ErrorMessage_Tai & vbCrLf & "あと、" & (180 - ProgressBarTay.Value) \ 60 & " 分 " & (180 - ProgressBarTay.Value) Mod 60 & " 秒後に対訳君をシャットダウンします。"
 
         '進捗バーの現在値を1増やす
         ProgressBarTay.Value = ProgressBarTay.Value + 1
