@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Jobs 2 to 6: the bar's own buttons and menu items.</summary>
+''' <summary>The bar's own buttons and menu items.</summary>
 Public Class BarTests
 
     Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)

@@ -1,6 +1,6 @@
 Imports CATStarterR.Module1
 
-''' <summary>Jobs 8 to 10: finding, adding and removing dictionaries.</summary>
+''' <summary>Finding, adding and removing dictionaries.</summary>
 Public Class DictionaryTests
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports CATStarterR.Module1
 
-''' <summary>Jobs 11 to 13: finding, adding and removing user glossaries (taipath).</summary>
+''' <summary>Finding, adding and removing user glossaries (taipath).</summary>
 Public Class GlossaryTests
 
     ''' <summary>

@@ -2,7 +2,7 @@ Imports CATStarterR.Module1
 Imports Microsoft.Win32
 Imports System.Net.Sockets
 
-''' <summary>Job 15: the LAN licence check.</summary>
+''' <summary>The LAN licence check.</summary>
 Public Class LicenceTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports CATStarterR.Module1
 Imports Microsoft.Win32
 
-''' <summary>Job 1: starting the bar.</summary>
+''' <summary>Starting the bar.</summary>
 Public Class StartTests
 
     <Fact>

@@ -135,7 +135,7 @@ Module TestHelper
                   End Sub)
     End Sub
 
-    ''' <summary>A utility job ends back at the hub: every other screen closed, the hub usable.</summary>
+    ''' <summary>A utility screen's work ends back at the hub: every other screen closed, the hub usable.</summary>
     Public Sub AssertBackAtHub()
         Assert.Equal({"対訳君ユーティリティ"}, Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.InvokeRequired AndAlso f.Visible).Select(Function(f) f.Text))
         Assert.True(Forms.frmA1_TaiyakuUtility.Enabled, "the hub is back but disabled")

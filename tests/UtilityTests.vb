@@ -1,6 +1,6 @@
 Imports CATStarterR.Module1
 
-''' <summary>Jobs 7 and 14: the utility's hub, the glossary menu, saving and restoring the settings.</summary>
+''' <summary>The utility's hub, the glossary menu, saving and restoring the settings.</summary>
 Public Class UtilityTests
 
     <Fact>
