@@ -164,8 +164,8 @@ Public Class frmA_Start
 
     'CA対訳君スタートバーの二重起動防止コード
     Dim strExe As String = Process.GetCurrentProcess().ProcessName
-    Dim PrcessList() As Process = Process.GetProcessesByName(strExe)
-    If PrcessList.Length > 1 Then
+    Dim ProcessList() As Process = Process.GetProcessesByName(strExe)
+    If ProcessList.Length > 1 Then
       'すでに起動していると判断する
       MessageBox.Show("このプログラムは、すでに起動しています。二重起動はできません!", "STARTBarの起動", MessageBoxButtons.OK)
       Application.Exit()
@@ -264,9 +264,9 @@ Public Class frmA_Start
       End If
     End If
     taiyakuOpen = TaiyakuExeClose(taiyakuOpen)
-    Dim msgTayariable As String = Nothing
+    Dim msgTayvariable As String = Nothing
     If taiyakuOpen = "Taiyaku" Then
-      msgTayariable = "対訳君 "
+      msgTayvariable = "対訳君 "
     End If
 
     CAOpen = CAExeClose(CAOpen)
@@ -278,16 +278,16 @@ Public Class frmA_Start
 
     If strCAPath = "CALess" Then
       If taiyakuOpen <> "OK" Then
-        MessageBox.Show(msgTayariable & " が既に立ち上がっています。" & vbCrLf & _
-                                msgTayariable & " を終了してから、このスタートメニューを" & vbCrLf & _
+        MessageBox.Show(msgTayvariable & " が既に立ち上がっています。" & vbCrLf & _
+                                msgTayvariable & " を終了してから、このスタートメニューを" & vbCrLf & _
                                   "起動してください。", "対訳君の二重起動防止", MessageBoxButtons.OK)
         Application.Exit()
         Exit Sub
       End If
     Else
       If CAOpen <> "OK" Or taiyakuOpen <> "OK" Then
-        MessageBox.Show(msgTayariable & "・" & msgCAvariable & " が既に立ち上がっています。" & vbCrLf & _
-                        msgTayariable & "・" & msgCAvariable & " を終了してから、" & vbCrLf & _
+        MessageBox.Show(msgTayvariable & "・" & msgCAvariable & " が既に立ち上がっています。" & vbCrLf & _
+                        msgTayvariable & "・" & msgCAvariable & " を終了してから、" & vbCrLf & _
                         "このスタートメニューを起動してください。", "CheckAlign と 対訳君の二重起動防止", MessageBoxButtons.OK)
         Application.Exit()
         Exit Sub
